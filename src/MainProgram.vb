@@ -60,6 +60,8 @@ Public Class MainProgram
         Dim fname As String = "" 'filename
         Dim strStream As System.IO.StreamReader
 
+        On Error GoTo ErrHandler
+
         'Open a file using standard open dialog
         ReturnVal = OpenFile.ShowDialog
 
@@ -74,6 +76,10 @@ Public Class MainProgram
             strStream.Close()
         End If
 
+        Exit Sub
+ErrHandler:
+        If strStream IsNot Nothing Then strStream.Close()
+        MsgBox("Operation cannot be completed as requested.")
     End Sub
 
     'File menu save item clicked
@@ -82,6 +88,8 @@ Public Class MainProgram
         Dim ReturnVal As Integer = 0 'Return value from file dialog box
         Dim fname As String = "" 'File name
         Dim strStream As System.IO.StreamWriter
+
+        On Error GoTo ErrHandler
 
         'Open Save dialog box
         ReturnVal = SaveFile.ShowDialog
@@ -97,6 +105,9 @@ Public Class MainProgram
             strStream.Close()
         End If
 
+        Exit Sub
+ErrHandler:
+        MsgBox("Operation cannot be completed as requested.")
     End Sub
 
 
@@ -139,6 +150,11 @@ Public Class MainProgram
 
             'Get ascii difference between ascii char and random char
             Def = NewA - Asc(Mid(txtMessage.Text, C, 1))
+
+            'Stop if the character has no code in the code page, as it would come back as a question mark
+            If Chr(Asc(Mid(txtMessage.Text, C, 1))) <> Mid(txtMessage.Text, C, 1) Then
+                GoTo ErrHandler
+            End If
 
             'Add negative sign to ensure data is accurately retrieved when reconstructing string
             If Def < 0 Then
@@ -319,6 +335,11 @@ ErrHandler:
 
         Exit Sub
 ErrHandler:
+        'Release and delete the downloaded version file if it could not be read
+        If ReadStream IsNot Nothing AndAlso ReadStream.BaseStream IsNot Nothing Then
+            ReadStream.Close()
+            My.Computer.FileSystem.DeleteFile(TextString)
+        End If
         MsgBox("Operation cannot be completed as requested.")
     End Sub
 

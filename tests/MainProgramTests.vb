@@ -143,7 +143,7 @@ Public Class MainProgramTests
     End Sub
 
     <Fact>
-    Public Sub CipherRefusesAnEmptyPassCodeAndDecipherTextNotInItsFormat()
+    Public Sub CipherRefusesAnEmptyPassCodeOrUncodedCharactersAndDecipherTextNotInItsFormat()
         Dim Main As MainProgram = Shown()
         Main.txtMessage.Text = "plain text"
 
@@ -153,6 +153,11 @@ Public Class MainProgramTests
         Main.txtPass.Text = "pa55"
         Assert.Equal("Operation cannot be completed as requested.", Message(Sub() Main.btnDecipher.PerformClick()))
         Assert.Equal("plain text", Main.txtMessage.Text)
+
+        'A character with no code in the code page is refused, not turned into a question mark
+        Main.txtMessage.Text = "plain " & ChrW(&H4E2D)
+        Assert.Equal("Operation cannot be completed as requested", Message(Sub() Main.btnCipher.PerformClick()))
+        Assert.Equal("plain " & ChrW(&H4E2D), Main.txtMessage.Text)
     End Sub
 
     <Fact>
