@@ -66,7 +66,7 @@ Public Class MainProgram
         ReturnVal = OpenFile.ShowDialog
 
         'If cancel button is not pressed
-        If ReturnVal <> 2 Then
+        If ReturnVal <> DialogResult.Cancel Then
             'get filename as string
             fname = OpenFile.FileName
 
@@ -95,7 +95,7 @@ ErrHandler:
         ReturnVal = SaveFile.ShowDialog
 
         'If save was not cancelled
-        If ReturnVal <> 2 Then
+        If ReturnVal <> DialogResult.Cancel Then
             'Get file name
             fname = SaveFile.FileName
 
