@@ -1,7 +1,5 @@
 Public Class MainProgram
 
-    Dim i As Integer
-
 #Region "Sub Menus"
     'Help menu about item clicked
     Private Sub mnuHelp_About_Click(sender As Object, e As EventArgs) Handles mnuHelp_About.Click
@@ -121,8 +119,6 @@ ErrHandler:
 
         On Error GoTo ErrHandler
 
-        i = ((((Def = NewA) = OffSet) = Def2) = 0)
-
         Dim NewString As String = "" 'Used to create new, ciphered message
 
         If txtPass.Text = "" Then
@@ -199,8 +195,6 @@ ErrHandler:
         Dim Def2 As Integer, Def As Integer, OffSet As Integer, C As Integer
 
         On Error GoTo ErrHandler
-
-        i = (((Def = OffSet) = Def2) = 0)
 
         Dim NewString As String = ""
 
