@@ -115,7 +115,7 @@ ErrHandler:
     'Cipher click
     Private Sub btnCipher_Click(sender As Object, e As EventArgs) Handles btnCipher.Click
 
-        Dim OffSet As Integer, Def As Integer, Def2 As Integer, C As Integer, NewA As Integer
+        Dim OffSet As Integer, Diff As Integer, Diff2 As Integer, C As Integer, NewA As Integer
 
         On Error GoTo ErrHandler
 
@@ -145,7 +145,7 @@ ErrHandler:
             NewA = Int((((126 - 32) + 1) * Rnd()) + 32)
 
             'Get ascii difference between ascii char and random char
-            Def = NewA - Asc(Mid(txtMessage.Text, C, 1))
+            Diff = NewA - Asc(Mid(txtMessage.Text, C, 1))
 
             'Stop if the character has no code in the code page, as it would come back as a question mark
             If Chr(Asc(Mid(txtMessage.Text, C, 1))) <> Mid(txtMessage.Text, C, 1) Then
@@ -153,30 +153,30 @@ ErrHandler:
             End If
 
             'Add negative sign to ensure data is accurately retrieved when reconstructing string
-            If Def < 0 Then
+            If Diff < 0 Then
                 NewString = NewString + "-"
-                Def = Def * -1
+                Diff = Diff * -1
             Else
                 NewString = NewString + "~"
             End If
 
 
             'Add ascii difference and 32 between numeric ascii char string and the character for clear reconstruction 
-            NewString = NewString + Chr(Def + 32)
+            NewString = NewString + Chr(Diff + 32)
 
             'Get ascii difference between random char and offset value
-            Def2 = OffSet - NewA
+            Diff2 = OffSet - NewA
 
             'Add negative sign to ensure data is accurately retrieved when reconstructing string
-            If Def2 < 0 Then
+            If Diff2 < 0 Then
                 NewString = NewString + "-"
-                Def2 = Def2 * -1
+                Diff2 = Diff2 * -1
             Else
                 NewString = NewString + "~"
             End If
 
             'Add ascii difference and 32 between numeric ascii char string and the character for clear reconstruction 
-            NewString = NewString + Chr(Def2 + 32)
+            NewString = NewString + Chr(Diff2 + 32)
 
         Next C
 
@@ -192,7 +192,7 @@ ErrHandler:
     'Decipher
     Private Sub btnDecipher_Click(sender As Object, e As EventArgs) Handles btnDecipher.Click
 
-        Dim Def2 As Integer, Def As Integer, OffSet As Integer, C As Integer
+        Dim Diff2 As Integer, Diff As Integer, OffSet As Integer, C As Integer
 
         On Error GoTo ErrHandler
 
@@ -221,21 +221,21 @@ ErrHandler:
 
             'Check if there is a negative sign and retrieve ascii difference between random char and the ascii char
             If Mid(txtMessage.Text, C, 1) = "-" Then
-                Def = (Asc(Mid(txtMessage.Text, C + 1, 1)) - 32) * -1
+                Diff = (Asc(Mid(txtMessage.Text, C + 1, 1)) - 32) * -1
             Else
-                Def = Asc(Mid(txtMessage.Text, C + 1, 1)) - 32
+                Diff = Asc(Mid(txtMessage.Text, C + 1, 1)) - 32
             End If
 
             'Get ascii difference between offset value and random char
-            Def2 = Asc(Mid(txtMessage.Text, C + 3, 1)) - 32
+            Diff2 = Asc(Mid(txtMessage.Text, C + 3, 1)) - 32
 
             'Check if there is a negative sign on that difference
             If Mid(txtMessage.Text, C + 2, 1) = "-" Then
-                Def2 = Def2 * -1
+                Diff2 = Diff2 * -1
             End If
 
             'Recreate clear text from opperations
-            NewString = NewString + Chr(OffSet - Def2 - Def)
+            NewString = NewString + Chr(OffSet - Diff2 - Diff)
 
         Next C
 
