@@ -265,7 +265,7 @@ ErrHandler:
 
         'Text file with current program version and file changes
         Dim TextRequester As System.Net.HttpWebRequest = DirectCast(System.Net.WebRequest.Create("http://updates.example/Documents/text_locker_version.txt"), System.Net.HttpWebRequest)
-        Dim TextString As String
+        Dim VersionFile As String
 
 
         'Reads data from internet
@@ -289,8 +289,8 @@ ErrHandler:
         End While
 
         'Create file to buffer internet data
-        TextString = Environ("temp") & "/Text_Locker_Version.txt"
-        DestinationStream = New System.IO.FileStream(TextString, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+        VersionFile = Environ("temp") & "/Text_Locker_Version.txt"
+        DestinationStream = New System.IO.FileStream(VersionFile, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
 
         'Save buffered data to file
         DestinationStream.Write(ReadDat, 0, Done)
@@ -301,8 +301,8 @@ ErrHandler:
 
 
         'Open downloaded version file in temp
-        Dim ReadStream As New System.IO.StreamReader(TextString)
-        Dim UpdateInt, NewMajor, Minor, Major As Integer
+        Dim ReadStream As New System.IO.StreamReader(VersionFile)
+        Dim NewMinor, NewMajor, Minor, Major As Integer
 
         Minor = My.Application.Info.Version.Minor
         Major = My.Application.Info.Version.Major
@@ -310,15 +310,15 @@ ErrHandler:
         'Parse newest major and minor versions
         With ReadStream
             NewMajor = CInt(.ReadLine)
-            UpdateInt = CInt(.ReadLine)
+            NewMinor = CInt(.ReadLine)
             .Close()
         End With
 
         'Delete temp file
-        My.Computer.FileSystem.DeleteFile(TextString)
+        My.Computer.FileSystem.DeleteFile(VersionFile)
 
         'Check if new update is available
-        If (UpdateInt > Minor And NewMajor = Major) Or NewMajor > Major Then
+        If (NewMinor > Minor And NewMajor = Major) Or NewMajor > Major Then
             'Open update form
             Dim NewUpdate As New Update
             NewUpdate.Show()
@@ -332,7 +332,7 @@ ErrHandler:
         'Release and delete the downloaded version file if it could not be read
         If ReadStream IsNot Nothing AndAlso ReadStream.BaseStream IsNot Nothing Then
             ReadStream.Close()
-            My.Computer.FileSystem.DeleteFile(TextString)
+            My.Computer.FileSystem.DeleteFile(VersionFile)
         End If
         MsgBox("Operation cannot be completed as requested.")
     End Sub
